@@ -459,6 +459,7 @@ Public Class Form1
         y = 540
         g.DrawString("F", af, Drawing.Brushes.Black, 440, y)
 
+        af.Dispose()
         g.Dispose()
     End Sub
 
